@@ -140,7 +140,7 @@ Public Class frmTELVILIO_DMHocKyDangKy
     End Sub
 	Private Sub SetValueFromUI()
         If Not loaded Then Exit Sub
-        cmbDot.SelectedValue = ValueOption0
+        cmbDot.Text = ValueOption0
         cmbHoc_ky.SelectedValue = ValueOption1
         If ValueOption2.Length > 0 Then
             ' Only the first four characters select the school-year item, so a stored Nam_hoc must
@@ -259,6 +259,7 @@ Public Class frmTELVILIO_DMHocKyDangKy
 	''' values, which is how Cancel discards what was typed.
 	''' </summary>
 	Private Sub ReloadDataGridView()
+		DataGridViewDM.DataSource = cls.CatalogueLoad(TableName, "", "", "")
 		VisibleCmd(True)
 		EnableTextBox(False)
 		DataGridViewDM.Enabled = True

@@ -165,6 +165,7 @@ Public Class frmTemplateDev
         ValueID = CInt(GridViewDM.GetRowCellValue(GridViewDM.FocusedRowHandle, FieldID).ToString())
         txtMa.Text = GridViewDM.GetRowCellValue(GridViewDM.FocusedRowHandle, FieldMa).ToString()
         txtTen.Text = GridViewDM.GetRowCellValue(GridViewDM.FocusedRowHandle, FieldTen).ToString()
+        GetValueFromUI()
     End Function
 
     ''' <summary>
@@ -321,6 +322,10 @@ Public Class frmTemplateDev
         ReloadDataGridView()
         edit = False
         add = False
+    End Sub
+
+    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+        Me.Close()
     End Sub
 
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
