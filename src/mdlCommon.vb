@@ -9,8 +9,6 @@ Module mdlCommon
     ''' <summary>Only the columns that a screen adds are shown.</summary>
     Public Sub SetUpDataGridView(ByVal grid As DataGridView)
         grid.AutoGenerateColumns = False
-        grid.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        grid.MultiSelect = False
     End Sub
 
     ''' <summary>The first column is the value, the second the text.</summary>
