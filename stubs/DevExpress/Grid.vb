@@ -282,16 +282,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End Get
         End Property
 
-        Public Property FocusedRowHandle As Integer
+        Public ReadOnly Property FocusedRowHandle As Integer
             Get
                 Return focused
             End Get
-            Set(value As Integer)
-                Dim index = RowIndexOf(value)
-                If index < 0 OrElse index >= grid.Rows.Count OrElse grid.Columns.Count = 0 Then Return
-                grid.CurrentCell = grid(0, index)
-                MoveFocus(value)
-            End Set
         End Property
 
         Public Function GetFocusedDataRow() As DataRow
@@ -317,8 +311,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Sub ExpandAllGroups()
         End Sub
 
+        ''' <summary>The fitted widths become the columns' own, so that they outlast the grid's refills.</summary>
         Public Sub BestFitColumns()
             grid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
+            For Each shown As DataGridViewColumn In grid.Columns
+                DirectCast(shown.Tag, GridColumn).Width = shown.Width
+            Next
         End Sub
 
         Friend Sub SetDataSource(value As Object)
