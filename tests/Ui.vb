@@ -79,8 +79,4 @@ Module Ui
         grid.CurrentCell = grid(Column(grid, caption), row)
         grid.CurrentCell.Value = value
     End Sub
-
-    Function Count(sql As String, ParamArray values() As Object) As Integer
-        Return UDB.SelectTable(sql, values).Rows.Count
-    End Function
 End Module

@@ -19,7 +19,6 @@ Namespace DevExpress.XtraGrid
             .AllowUserToDeleteRows = False, .MultiSelect = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect}
         Friend ReadOnly GroupPanel As New Label With {.Dock = DockStyle.Top, .Height = 26, .TextAlign = ContentAlignment.MiddleCenter}
         Private mainViewValue As BaseView
-        Private dataSourceValue As Object
 
         Public Sub New()
             Controls.Add(Grid)
@@ -40,12 +39,8 @@ Namespace DevExpress.XtraGrid
         End Property
 
         ''' <summary>A DataTable or a DataView, shown through the MainView.</summary>
-        Public Property DataSource As Object
-            Get
-                Return dataSourceValue
-            End Get
+        Public WriteOnly Property DataSource As Object
             Set(value As Object)
-                dataSourceValue = value
                 DirectCast(MainView, GridView).SetDataSource(value)
             End Set
         End Property

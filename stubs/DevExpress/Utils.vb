@@ -11,7 +11,6 @@ Namespace DevExpress.Utils
     ''' </summary>
     Public Class AppearanceObject
         Private ReadOnly owner As Control
-        Private fontValue As Font
 
         Public Sub New(Optional owner As Control = Nothing)
             Me.owner = owner
@@ -20,12 +19,8 @@ Namespace DevExpress.Utils
         Public ReadOnly Property Options As New AppearanceOptions
         Public ReadOnly Property TextOptions As New TextOptions
 
-        Public Property Font As Font
-            Get
-                Return fontValue
-            End Get
+        Public WriteOnly Property Font As Font
             Set(value As Font)
-                fontValue = value
                 If owner IsNot Nothing Then owner.Font = value
             End Set
         End Property
