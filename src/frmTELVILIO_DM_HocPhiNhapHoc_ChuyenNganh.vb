@@ -62,9 +62,9 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_ChuyenNganh
 
     End Sub
     ''' <summary>
-    ''' Saving replaces the entry keyed by hệ, chuyên ngành and intake year: any stored row for that
-    ''' key is deleted, then one row is inserted. This keeps one rate per key. Errors are shown to
-    ''' the user. The Finally block always reloads and locks the grid.
+    ''' Saving replaces the entry keyed by hệ, chuyên ngành and intake year: an edited entry's stored
+    ''' key and any stored row for the new key are deleted, then one row is inserted. This keeps one
+    ''' rate per key. Errors are shown to the user. The Finally block always reloads and locks the grid.
     ''' </summary>
     Private Sub grvDanhSach_RowUpdated(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.RowObjectEventArgs) Handles grvDanhSach.RowUpdated
         Try
@@ -75,6 +75,8 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_ChuyenNganh
             ' example 12.5 becomes 12.
             Dim So_tien As Integer = grvDanhSach.GetFocusedDataRow("Phan_tram_mien_giam")
             Dim Nam_tuyen_sinh As Integer = grvDanhSach.GetFocusedDataRow("Nam_tuyen_sinh")
+            Dim dtr As DataRow = grvDanhSach.GetFocusedDataRow()
+            If dtr.RowState = DataRowState.Modified Then Delete(dtr("ID_he", DataRowVersion.Original), dtr("ID_chuyen_nganh", DataRowVersion.Original), dtr("Nam_tuyen_sinh", DataRowVersion.Original))
             Delete(ID_he, ID_kv, Nam_tuyen_sinh)
             Insert(ID_he, ID_kv, Nam_tuyen_sinh, So_tien)
         Catch ex As Exception
@@ -96,7 +98,7 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_ChuyenNganh
 
     Private Sub btnXoa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXoa.Click
         Try
-            ' CShort overflows above 32767. The empty Catch then swallows the error and nothing is
+            ' CShort overflows above 32767. The Catch then shows the error and nothing is
             ' deleted.
             Dim ID_he As Integer = CShort(grvDanhSach.GetFocusedDataRow("ID_he"))
             Dim ID_kv As Integer = CShort(grvDanhSach.GetFocusedDataRow("ID_chuyen_nganh"))
@@ -108,7 +110,7 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_ChuyenNganh
             End If
 
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 

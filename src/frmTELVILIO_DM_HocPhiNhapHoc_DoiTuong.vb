@@ -75,8 +75,11 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_DoiTuong
             ' A fractional percentage is rounded to a whole number here.
             Dim _SO_tien As Integer = grvDanhSach.GetFocusedDataRow.Item("Phan_tram_mien_giam")
             Dim _Nam_nhap_hoc As Integer = grvDanhSach.GetFocusedDataRow.Item("Nam_tuyen_sinh")
-            ' Saving replaces the row keyed by program, category and year: any row with these
-            ' three values is deleted first, then the edited values are inserted.
+            ' Saving replaces the row keyed by program, category and year: an edited row's stored
+            ' key and any row with these three values are deleted first, then the edited values
+            ' are inserted.
+            Dim _dr As DataRow = grvDanhSach.GetFocusedDataRow
+            If _dr.RowState = DataRowState.Modified Then Delete(_dr("ID_he", DataRowVersion.Original), _dr("ID_dt", DataRowVersion.Original), _dr("Nam_tuyen_sinh", DataRowVersion.Original))
             Delete(_ID_he, _ID_kv, _Nam_nhap_hoc)
             Insert(_ID_he, _ID_kv, _Nam_nhap_hoc, _SO_tien)
         Catch ex As Exception
@@ -104,7 +107,7 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_DoiTuong
     Private Sub btnXoa_Click(sender As Object, e As EventArgs) Handles btnXoa.Click
         Try
 
-            ' These keys are Int16, so values above 32767 overflow; the exception is swallowed and
+            ' These keys are Int16, so values above 32767 overflow; the exception is shown and
             ' nothing is deleted.
             Dim _ID_he As Int16 = grvDanhSach.GetFocusedDataRow.Item("ID_he")
             Dim _ID_kv As Int16 = grvDanhSach.GetFocusedDataRow.Item("ID_dt")
@@ -115,6 +118,7 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_DoiTuong
                 Reload()
             End If
         Catch ex As Exception
+            mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 

@@ -70,8 +70,10 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_KhuVuc
             Dim ID_kv As Integer = CShort(grvDanhSach.GetFocusedDataRow()("ID_kv"))
             Dim So_tien As Integer = CInt(grvDanhSach.GetFocusedDataRow()("So_tien"))
             Dim Nam_tuyen_sinh As Integer = CShort(grvDanhSach.GetFocusedDataRow()("Nam_tuyen_sinh"))
-            ' Saves by deleting any row with the same program, region and year and then inserting,
-            ' so one path serves both new rows and edits.
+            ' Saves by deleting an edited row's stored key and any row with the same program,
+            ' region and year and then inserting, so one path serves both new rows and edits.
+            Dim row As DataRow = grvDanhSach.GetFocusedDataRow()
+            If row.RowState = DataRowState.Modified Then Delete(row("ID_he", DataRowVersion.Original), row("ID_kv", DataRowVersion.Original), row("Nam_tuyen_sinh", DataRowVersion.Original))
             Delete(ID_he, ID_kv, Nam_tuyen_sinh)
             Insert(ID_he, ID_kv, Nam_tuyen_sinh, So_tien)
         Catch ex As Exception
@@ -97,7 +99,7 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_KhuVuc
 
     Private Sub btnXoa_Click(sender As Object, e As EventArgs) Handles btnXoa.Click
         Try
-            ' If no data row is focused, the exception is caught silently and nothing is deleted.
+            ' If no data row is focused, the exception is shown and nothing is deleted.
             Dim ID_he As Integer = CShort(grvDanhSach.GetFocusedDataRow()("ID_he"))
             Dim ID_kv As Integer = CShort(grvDanhSach.GetFocusedDataRow()("ID_kv"))
             Dim Nam_tuyen_sinh As Integer = CShort(grvDanhSach.GetFocusedDataRow()("Nam_tuyen_sinh"))
@@ -106,7 +108,7 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_KhuVuc
                 Call Reload()
             End If
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 

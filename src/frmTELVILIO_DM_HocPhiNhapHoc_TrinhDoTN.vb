@@ -69,9 +69,9 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_TrinhDoTN
     End Sub
 
     ''' <summary>
-    ''' Saves an edit as a delete then an insert on the programme, level and year key, so that key
-    ''' ends with exactly one row. The Finally block reloads and returns to the read-only name view
-    ''' even when saving fails.
+    ''' Saves an edit as a delete of the row's stored key and of the new programme, level and year
+    ''' key, then an insert, so that key ends with exactly one row. The Finally block reloads and
+    ''' returns to the read-only name view even when saving fails.
     ''' </summary>
     Private Sub grvDanhSach_RowUpdated(sender As Object, e As DevExpress.XtraGrid.Views.Base.RowObjectEventArgs) Handles grvDanhSach.RowUpdated
         Dim dt As DataView
@@ -83,6 +83,8 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_TrinhDoTN
             ' empty cell throws and is reported by the Catch.
             Dim So_tien As Integer = grvDanhSach.GetFocusedDataRow.Item("Phan_tram_mien_giam")
             Dim Nam_tuyen_sinh As Integer = grvDanhSach.GetFocusedDataRow.Item("Nam_tuyen_sinh")
+            Dim dr As DataRow = grvDanhSach.GetFocusedDataRow
+            If dr.RowState = DataRowState.Modified Then Delete(dr("ID_he", DataRowVersion.Original), dr("ID_trinh_do", DataRowVersion.Original), dr("Nam_tuyen_sinh", DataRowVersion.Original))
             Delete(ID_he, ID_kv, Nam_tuyen_sinh)
             Insert(ID_he, ID_kv, Nam_tuyen_sinh, So_tien)
         Catch ex As Exception
@@ -110,8 +112,8 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_TrinhDoTN
 
     Private Sub btnXoa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXoa.Click
         Try
-            ' Read as Int16, so a value above 32767 throws. The empty Catch then deletes nothing
-            ' and shows no message.
+            ' Read as Int16, so a value above 32767 throws. The Catch then deletes nothing and
+            ' shows the error.
             Dim ID_he As Int16 = grvDanhSach.GetFocusedDataRow.Item("ID_he")
             Dim ID_kv As Int16 = grvDanhSach.GetFocusedDataRow.Item("ID_trinh_do")
             Dim Nam_tuyen_sinh As Int16 = grvDanhSach.GetFocusedDataRow.Item("Nam_tuyen_sinh")
@@ -120,7 +122,7 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_TrinhDoTN
                 Reload()
             End If
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 

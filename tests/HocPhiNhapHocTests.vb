@@ -92,6 +92,21 @@ Public Class HocPhiNhapHocTests
     End Sub
 
     <Theory, MemberData(NameOf(Screens))>
+    Public Sub EditingTheYearMovesTheFee(screen As Screen)
+        Dim year = Date.Now.Year - 1
+        screen.AddFee(year, 30)
+        Using form = screen.Open()
+            Dim grid = screen.Grid(form)
+            FocusRow(grid, "Năm tuyển sinh", year.ToString())
+            Raise(grid, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            SetCell(grid, Texts(grid, "Năm tuyển sinh").IndexOf(year.ToString()), "Năm tuyển sinh", (year + 2).ToString())
+            Assert.Empty(Answering("OK", Sub() FocusRow(grid, "Năm tuyển sinh", "")))
+        End Using
+        Assert.Empty(screen.Fees(year))
+        Assert.Equal({"10," & screen.KeyId & ",30"}, screen.Fees(year + 2))
+    End Sub
+
+    <Theory, MemberData(NameOf(Screens))>
     Public Sub DeletesAFeeOnlyWhenConfirmed(screen As Screen)
         screen.AddFee(2023, 30)
         Using form = screen.Open()
