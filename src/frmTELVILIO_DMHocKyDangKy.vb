@@ -325,6 +325,7 @@ Public Class frmTELVILIO_DMHocKyDangKy
 		' at the bottom.
 		Dim myBrush As Brush = New Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
 		e.Graphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+		myBrush.Dispose()
 	End Sub
 	Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
 		Try
@@ -364,6 +365,7 @@ Public Class frmTELVILIO_DMHocKyDangKy
 				End If
 			End If
 		Catch ex As Exception
+			Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
 		End Try
 	End Sub
 	Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
@@ -397,6 +399,7 @@ Public Class frmTELVILIO_DMHocKyDangKy
 				edit = False
 			End If
 		Catch ex As Exception
+			Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
 		End Try
 	End Sub
 	''' <summary>

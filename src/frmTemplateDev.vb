@@ -161,7 +161,7 @@ Public Class frmTemplateDev
     ''' <remarks></remarks>
     Private Function CheckSelectedGridView()
         ' ValueID is the key that cmdEdit, cmdSave and cmdDelete pass on. It is only refreshed
-        ' here.
+        ' here, after a delete has cleared it.
         ValueID = CInt(GridViewDM.GetRowCellValue(GridViewDM.FocusedRowHandle, FieldID).ToString())
         txtMa.Text = GridViewDM.GetRowCellValue(GridViewDM.FocusedRowHandle, FieldMa).ToString()
         txtTen.Text = GridViewDM.GetRowCellValue(GridViewDM.FocusedRowHandle, FieldTen).ToString()
@@ -220,6 +220,7 @@ Public Class frmTemplateDev
         ' An angle of 90 degrees draws the gradient vertically, from gBgColor1 to gBgColor2.
         br = New Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
 #End Region
 
@@ -280,6 +281,7 @@ Public Class frmTemplateDev
                 If Not (CheckExist(ValueMa)) Then
                     cls.CatalogueInsert(TableName, FieldMa, ValueMa, FieldTen, ValueTen)
                     ReloadDataGridView()
+                    CheckSelectedGridView()
                     ' The add flag is cleared only after a successful insert. On a duplicate code
                     ' the form stays in add mode so the user can correct the code and save again.
                     add = False
@@ -306,6 +308,7 @@ Public Class frmTemplateDev
 
             End If
         Catch ex As Exception
+            mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 
@@ -331,10 +334,12 @@ Public Class frmTemplateDev
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         Try
             If ValueID < 0 Then Exit Sub
-            ' The grid is reloaded only when the delete reports success. Otherwise the current
-            ' view is left as it is.
+            ' The grid is reloaded only when the delete reports success, and the key then moves to
+            ' the focused row, or to none. Otherwise the current view is left as it is.
             If cls.CatalogueDelete(TableName, FieldID, ValueID) Then
+                ValueID = -1
                 ReloadDataGridView()
+                CheckSelectedGridView()
             End If
         Catch ex As Exception
         End Try

@@ -51,6 +51,17 @@ Public Class HocKyDangKyTests
     End Sub
 
     <Fact>
+    Public Sub TellsWhenTheDatabaseRefusesASave()
+        Using screen = Open(Of frmTELVILIO_DMHocKyDangKy)()
+            screen.cmdAdd.PerformClick()
+            Enter(screen, "8", New Date(2026, 9, 1), New Date(2026, 12, 31))
+            WithoutTable("PLAN_HocKyDangKy", Sub() Assert.Equal({"Thông báo"}, Answering("OK", AddressOf screen.cmdSave.PerformClick)))
+            Assert.True(screen.cmdSave.Visible)
+        End Using
+        Assert.Equal(0, Terms(8).Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub RefusesMissingValuesAndARangeThatDoesNotEndLater()
         Using screen = Open(Of frmTELVILIO_DMHocKyDangKy)()
             screen.cmdAdd.PerformClick()

@@ -29,15 +29,33 @@ Public Class TemplateDevTests
 
     <Fact>
     Public Sub AddsARoom()
+        AddRoom("A00", "Phòng hành chính")
         Using screen = Open(Of frmTemplateDev)()
+            ClickRoom(screen, "A00")
             screen.cmdAdd.PerformClick()
             screen.txtMa.Text = "A01"
             screen.txtTen.Text = "Phòng đào tạo"
             Assert.Empty(Answering("OK", AddressOf screen.cmdSave.PerformClick))
             Assert.Contains("A01", Texts(Cells(screen.DataGridViewDM), "Mã phòng"))
             Assert.True(screen.cmdAdd.Visible)
+            ' Sửa then Lưu saves the row that the boxes show, not the row clicked before Thêm.
+            screen.cmdEdit.PerformClick()
+            Assert.Empty(Answering("OK", AddressOf screen.cmdSave.PerformClick))
         End Using
         Assert.Equal({"Phòng đào tạo"}, Rooms("A01"))
+        Assert.Equal({"Phòng hành chính"}, Rooms("A00"))
+    End Sub
+
+    <Fact>
+    Public Sub TellsWhenTheDatabaseRefusesASave()
+        Using screen = Open(Of frmTemplateDev)()
+            screen.cmdAdd.PerformClick()
+            screen.txtMa.Text = "F01"
+            screen.txtTen.Text = "Phòng lỗi"
+            WithoutTable("HR_DM_PHONG", Sub() Assert.Equal({"Thông báo"}, Answering("OK", AddressOf screen.cmdSave.PerformClick)))
+            Assert.True(screen.cmdSave.Visible)
+        End Using
+        Assert.Empty(Rooms("F01"))
     End Sub
 
     <Fact>
@@ -93,6 +111,13 @@ Public Class TemplateDevTests
             ClickRoom(screen, "X01")
             screen.cmdDelete.PerformClick()
             Assert.DoesNotContain("X01", Texts(Cells(screen.DataGridViewDM), "Mã phòng"))
+            ' Sửa then works on the row that the grid now focuses, which the boxes show.
+            Dim code = screen.txtMa.Text, name = screen.txtTen.Text
+            screen.cmdEdit.PerformClick()
+            screen.txtTen.Text = "Phòng sau khi xoá"
+            Assert.Empty(Answering("OK", AddressOf screen.cmdSave.PerformClick))
+            Assert.Equal({"Phòng sau khi xoá"}, Rooms(code))
+            UDB.Execute("UPDATE HR_DM_PHONG SET Phong = @p0 WHERE Ma_phong = @p1", name, code)
         End Using
         Assert.Empty(Rooms("X01"))
         Assert.Equal(1, Rooms("X02").Count)

@@ -46,6 +46,16 @@ Module Ui
         Return boxes.Select(Function(box) box.Text).ToList()
     End Function
 
+    ''' <summary>Runs act while the table is missing, so that the database refuses the screen's SQL.</summary>
+    Sub WithoutTable(table As String, act As Action)
+        UDB.Execute("ALTER TABLE " & table & " RENAME TO Missing")
+        Try
+            act()
+        Finally
+            UDB.Execute("ALTER TABLE Missing RENAME TO " & table)
+        End Try
+    End Sub
+
     ''' <summary>A user's click, double-click or key press on a control.</summary>
     Sub Raise(target As Control, handler As String, e As EventArgs)
         target.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
