@@ -85,10 +85,8 @@ Public Class frmTELVILIO_DMKhoa_ChuyenNganh
                     If _check.Rows.Count > 0 Then
 
                         MessageBox.Show("Dữ liệu đã tồn tại", "Lỗi", MessageBoxButtons.OK)
-                        ' Stops at the first duplicate. Rows ticked before it are already
-                        ' inserted, later ones are skipped, and the pick list stays open in add
-                        ' mode.
-                        Exit Sub
+                        ' A duplicate is skipped; the other ticked rows are still inserted.
+                        Continue For
                     Else
                         ' Values are positional, so the table's columns must be in the order
                         ' ID_khoa, ID_chuyen_nganh, ID_he.
@@ -114,8 +112,8 @@ Public Class frmTELVILIO_DMKhoa_ChuyenNganh
     Private Sub cmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
         Try
 
-            ' With no focused occupation row, this line throws and the empty Catch skips the
-            ' delete.
+            ' With no focused occupation row, this line throws and the Catch skips the delete
+            ' with a message.
             Dim id As Integer = CInt(grvNgheTheoKhoa.GetFocusedDataRow().Item("ID_chuyen_nganh"))
             If System.Windows.Forms.DialogResult.Yes = MessageBox.Show("Bạn có chắc chắn muốn xóa nghề này ?", "Lưu ý", MessageBoxButtons.YesNo, MessageBoxIcon.Question) Then
                 Dim stSQL As String = "Delete From STU_Khoa_ChuyenNganh Where ID_khoa = " & _idKhoa & " And ID_chuyen_nganh = " & id & "AND ID_he = " & _idHe
@@ -125,7 +123,7 @@ Public Class frmTELVILIO_DMKhoa_ChuyenNganh
             Load_Nghe_By_ID_Khoa()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

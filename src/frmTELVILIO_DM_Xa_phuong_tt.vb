@@ -103,8 +103,7 @@ Public Class frmTELVILIO_DM_Xa_phuong_tt
 
     Private Sub btnXoa_Click(sender As Object, e As EventArgs) Handles btnXoa.Click
         Try
-            ' With no focused row this throws and the empty Catch skips the delete without a
-            ' message.
+            ' With no focused row this throws and the Catch skips the delete with a message.
             Dim ID_xa As Integer = grvDanhSach.GetFocusedDataRow.Item("ID_xa")
             If System.Windows.Forms.DialogResult.Yes = System.Windows.Forms.MessageBox.Show("Bạn chắc chắn muốn xóa dữ liệu này ?", "Lưu ý", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question) Then
                 Dim iStr As String = "DELETE STU_XaPhuong WHERE ID_xa=" & ID_xa
@@ -113,7 +112,7 @@ Public Class frmTELVILIO_DM_Xa_phuong_tt
             End If
 
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 

@@ -63,7 +63,7 @@ Public Class KhoaChuyenNganhTests
             Dim pick = Cells(screen.grctrlNgheDaoTao)
             SetCell(pick, FocusRow(pick, "Tên nghề", "Kế toán doanh nghiệp"), "Chọn", True)
             Assert.Equal({"Lỗi"}, Answering("OK", AddressOf screen.btnLuu.PerformClick))
-            Assert.True(screen.grctrlNgheDaoTao.Visible)
+            Assert.False(screen.grctrlNgheDaoTao.Visible)
         End Using
         Assert.Equal({4}, Links(3, 11))
     End Sub
