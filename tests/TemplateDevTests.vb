@@ -117,6 +117,7 @@ Public Class TemplateDevTests
             screen.txtTen.Text = "Phòng sau khi xoá"
             Assert.Empty(Answering("OK", AddressOf screen.cmdSave.PerformClick))
             Assert.Equal({"Phòng sau khi xoá"}, Rooms(code))
+            ' That row may be another test's, so its name goes back.
             UDB.Execute("UPDATE HR_DM_PHONG SET Phong = @p0 WHERE Ma_phong = @p1", name, code)
         End Using
         Assert.Empty(Rooms("X01"))
