@@ -4,7 +4,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 
 Public Class frmTELVILIO_DM_HocPhiNhapHoc_ChuyenNganh
 
-    Private Sub frmTELVILIO_DM_HocPhiNhapHoc_KhuVuc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTELVILIO_DM_HocPhiNhapHoc_ChuyenNganh_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Reload()
 
     End Sub
@@ -55,7 +55,7 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_ChuyenNganh
 
         End Try
     End Sub
-    Private Sub GridView1_InitNewRow(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles grvDanhSach.InitNewRow
+    Private Sub grvDanhSach_InitNewRow(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles grvDanhSach.InitNewRow
         Dim View As GridView = CType(sender, GridView)
         ' New rows start with the current year as the intake year.
         View.SetRowCellValue(e.RowHandle, View.Columns("Nam_tuyen_sinh"), Date.Now.Year)
@@ -68,7 +68,6 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_ChuyenNganh
     ''' </summary>
     Private Sub grvDanhSach_RowUpdated(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.RowObjectEventArgs) Handles grvDanhSach.RowUpdated
         Try
-            Dim dtbSource As DataView = CType(grvDanhSach.DataSource, DataView)
             Dim ID_he As Integer = grvDanhSach.GetFocusedDataRow("ID_he")
             Dim ID_kv As Integer = grvDanhSach.GetFocusedDataRow("ID_chuyen_nganh")
             ' The value is converted to Integer, so a fractional percentage would be rounded, for

@@ -1,5 +1,5 @@
 Public Class frmTELVILIO_DM_HocPhiNhapHoc_DoiTuong
-    Private Sub frmTELVILIO_DM_HocPhiNhapHoc_KhuVuc_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmTELVILIO_DM_HocPhiNhapHoc_DoiTuong_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Reload()
 
@@ -60,7 +60,7 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_DoiTuong
         End Try
     End Sub
 
-    Private Sub GridView1_InitNewRow(sender As Object, e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles grvDanhSach.InitNewRow
+    Private Sub grvDanhSach_InitNewRow(sender As Object, e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles grvDanhSach.InitNewRow
         Dim View As DevExpress.XtraGrid.Views.Grid.GridView = sender
         ' New rows default to the current year.
         View.SetRowCellValue(e.RowHandle, View.Columns("Nam_tuyen_sinh"), DateTime.Now.Year)
@@ -69,7 +69,6 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_DoiTuong
 
     Private Sub grvDanhSach_RowUpdated(sender As Object, e As DevExpress.XtraGrid.Views.Base.RowObjectEventArgs) Handles grvDanhSach.RowUpdated
         Try
-            Dim _row As DataView = grvDanhSach.DataSource
             Dim _ID_he As Integer = grvDanhSach.GetFocusedDataRow.Item("ID_he")
             Dim _ID_kv As Integer = grvDanhSach.GetFocusedDataRow.Item("ID_dt")
             ' A fractional percentage is rounded to a whole number here.

@@ -55,7 +55,7 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_KhuVuc
         End Try
     End Sub
 
-    Private Sub GridView1_InitNewRow(sender As Object, e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles grvDanhSach.InitNewRow
+    Private Sub grvDanhSach_InitNewRow(sender As Object, e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles grvDanhSach.InitNewRow
         Dim View As DevExpress.XtraGrid.Views.Grid.GridView = sender
         ' A new row starts with the current year as its intake year.
         View.SetRowCellValue(e.RowHandle, View.Columns("Nam_tuyen_sinh"), DateTime.Now.Year)
@@ -63,7 +63,6 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_KhuVuc
 
     Private Sub grvDanhSach_RowUpdated(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.RowObjectEventArgs) Handles grvDanhSach.RowUpdated
         Try
-            Dim view As DataView = grvDanhSach.DataSource
             ' CShort throws on values outside -32768 to 32767, and that error is shown by the
             ' Catch below.
             Dim ID_he As Integer = CShort(grvDanhSach.GetFocusedDataRow()("ID_he"))

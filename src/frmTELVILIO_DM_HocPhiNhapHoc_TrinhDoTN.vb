@@ -2,7 +2,7 @@ Imports TELVILIO.Machine
 
 Public Class frmTELVILIO_DM_HocPhiNhapHoc_TrinhDoTN
 
-    Private Sub frmTELVILIO_DM_HocPhiNhapHoc_KhuVuc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTELVILIO_DM_HocPhiNhapHoc_TrinhDoTN_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Reload()
     End Sub
 
@@ -62,7 +62,7 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_TrinhDoTN
 
         End Try
     End Sub
-    Private Sub GridView1_InitNewRow(sender As Object, e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles grvDanhSach.InitNewRow
+    Private Sub grvDanhSach_InitNewRow(sender As Object, e As DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs) Handles grvDanhSach.InitNewRow
         Dim View As DevExpress.XtraGrid.Views.Grid.GridView = sender
         ' New rows default to the current year.
         View.SetRowCellValue(e.RowHandle, View.Columns("Nam_tuyen_sinh"), DateTime.Now.Year)
@@ -74,9 +74,7 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_TrinhDoTN
     ''' returns to the read-only name view even when saving fails.
     ''' </summary>
     Private Sub grvDanhSach_RowUpdated(sender As Object, e As DevExpress.XtraGrid.Views.Base.RowObjectEventArgs) Handles grvDanhSach.RowUpdated
-        Dim dt As DataView
         Try
-            dt = grvDanhSach.DataSource
             Dim ID_he As Integer = grvDanhSach.GetFocusedDataRow.Item("ID_he")
             Dim ID_kv As Integer = grvDanhSach.GetFocusedDataRow.Item("ID_trinh_do")
             ' A fractional percentage is rounded to an integer here, e.g. 12.7 becomes 13. An

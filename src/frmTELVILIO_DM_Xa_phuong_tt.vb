@@ -53,7 +53,6 @@ Public Class frmTELVILIO_DM_Xa_phuong_tt
 
     Private Sub grvDanhSach_RowUpdated(sender As Object, e As Views.Base.RowObjectEventArgs) Handles grvDanhSach.RowUpdated
         Try
-            Dim dv As DataView = grvDanhSach.DataSource
             ' CShort throws on a null or out-of-range ID; the Catch shows the message and the
             ' Finally reload drops the edit.
             Dim Id_huyen As Integer = CShort(grvDanhSach.GetFocusedDataRow.Item("ID_huyen"))
