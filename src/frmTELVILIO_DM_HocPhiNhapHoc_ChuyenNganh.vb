@@ -69,15 +69,15 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_ChuyenNganh
     Private Sub grvDanhSach_RowUpdated(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.RowObjectEventArgs) Handles grvDanhSach.RowUpdated
         Try
             Dim ID_he As Integer = grvDanhSach.GetFocusedDataRow("ID_he")
-            Dim ID_kv As Integer = grvDanhSach.GetFocusedDataRow("ID_chuyen_nganh")
+            Dim ID_chuyen_nganh As Integer = grvDanhSach.GetFocusedDataRow("ID_chuyen_nganh")
             ' The value is converted to Integer, so a fractional percentage would be rounded, for
             ' example 12.5 becomes 12.
-            Dim So_tien As Integer = grvDanhSach.GetFocusedDataRow("Phan_tram_mien_giam")
+            Dim Phan_tram_mien_giam As Integer = grvDanhSach.GetFocusedDataRow("Phan_tram_mien_giam")
             Dim Nam_tuyen_sinh As Integer = grvDanhSach.GetFocusedDataRow("Nam_tuyen_sinh")
             Dim dtr As DataRow = grvDanhSach.GetFocusedDataRow()
             If dtr.RowState = DataRowState.Modified Then Delete(dtr("ID_he", DataRowVersion.Original), dtr("ID_chuyen_nganh", DataRowVersion.Original), dtr("Nam_tuyen_sinh", DataRowVersion.Original))
-            Delete(ID_he, ID_kv, Nam_tuyen_sinh)
-            Insert(ID_he, ID_kv, Nam_tuyen_sinh, So_tien)
+            Delete(ID_he, ID_chuyen_nganh, Nam_tuyen_sinh)
+            Insert(ID_he, ID_chuyen_nganh, Nam_tuyen_sinh, Phan_tram_mien_giam)
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         Finally
@@ -86,12 +86,12 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_ChuyenNganh
         End Try
     End Sub
 
-    Private Sub Delete(ByVal ID_he As Integer, ByVal ID_kv As Integer, ByVal Nam_tuyen_sinh As Integer)
-        Dim str As String = "DELETE STU_HocPhiNhapHoc_ChuyenNganh WHERE ID_he=" & ID_he & " AND ID_chuyen_nganh=" & ID_kv & " AND Nam_tuyen_sinh=" & Nam_tuyen_sinh
+    Private Sub Delete(ByVal ID_he As Integer, ByVal ID_chuyen_nganh As Integer, ByVal Nam_tuyen_sinh As Integer)
+        Dim str As String = "DELETE STU_HocPhiNhapHoc_ChuyenNganh WHERE ID_he=" & ID_he & " AND ID_chuyen_nganh=" & ID_chuyen_nganh & " AND Nam_tuyen_sinh=" & Nam_tuyen_sinh
         Machine.UDB.Execute(str)
     End Sub
-    Private Sub Insert(ByVal ID_he As Integer, ByVal ID_kv As Integer, ByVal Nam_tuyen_sinh As Integer, ByVal So_tien As Integer)
-        Dim str As String = "INSERT INTO STU_HocPhiNhapHoc_ChuyenNganh(ID_he,ID_chuyen_nganh,Nam_tuyen_sinh,Phan_tram_mien_giam) VALUES(" & ID_he & "," & ID_kv & "," & Nam_tuyen_sinh & "," & So_tien & ")"
+    Private Sub Insert(ByVal ID_he As Integer, ByVal ID_chuyen_nganh As Integer, ByVal Nam_tuyen_sinh As Integer, ByVal Phan_tram_mien_giam As Integer)
+        Dim str As String = "INSERT INTO STU_HocPhiNhapHoc_ChuyenNganh(ID_he,ID_chuyen_nganh,Nam_tuyen_sinh,Phan_tram_mien_giam) VALUES(" & ID_he & "," & ID_chuyen_nganh & "," & Nam_tuyen_sinh & "," & Phan_tram_mien_giam & ")"
         Machine.UDB.Execute(str)
     End Sub
 
@@ -100,11 +100,11 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_ChuyenNganh
             ' CShort overflows above 32767. The Catch then shows the error and nothing is
             ' deleted.
             Dim ID_he As Integer = CShort(grvDanhSach.GetFocusedDataRow("ID_he"))
-            Dim ID_kv As Integer = CShort(grvDanhSach.GetFocusedDataRow("ID_chuyen_nganh"))
+            Dim ID_chuyen_nganh As Integer = CShort(grvDanhSach.GetFocusedDataRow("ID_chuyen_nganh"))
             Dim Nam_tuyen_sinh As Integer = CShort(grvDanhSach.GetFocusedDataRow("Nam_tuyen_sinh"))
 
             If DialogResult.Yes = MessageBox.Show("Bạn chắc chắn muốn xóa dữ liệu này ?", "Lưu ý", MessageBoxButtons.YesNo, MessageBoxIcon.Question) Then
-                Delete(ID_he, ID_kv, Nam_tuyen_sinh)
+                Delete(ID_he, ID_chuyen_nganh, Nam_tuyen_sinh)
                 Reload()
             End If
 

@@ -70,17 +70,17 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_DoiTuong
     Private Sub grvDanhSach_RowUpdated(sender As Object, e As DevExpress.XtraGrid.Views.Base.RowObjectEventArgs) Handles grvDanhSach.RowUpdated
         Try
             Dim _ID_he As Integer = grvDanhSach.GetFocusedDataRow.Item("ID_he")
-            Dim _ID_kv As Integer = grvDanhSach.GetFocusedDataRow.Item("ID_dt")
+            Dim _ID_dt As Integer = grvDanhSach.GetFocusedDataRow.Item("ID_dt")
             ' A fractional percentage is rounded to a whole number here.
-            Dim _SO_tien As Integer = grvDanhSach.GetFocusedDataRow.Item("Phan_tram_mien_giam")
+            Dim _Phan_tram_mien_giam As Integer = grvDanhSach.GetFocusedDataRow.Item("Phan_tram_mien_giam")
             Dim _Nam_nhap_hoc As Integer = grvDanhSach.GetFocusedDataRow.Item("Nam_tuyen_sinh")
             ' Saving replaces the row keyed by program, category and year: an edited row's stored
             ' key and any row with these three values are deleted first, then the edited values
             ' are inserted.
             Dim _dr As DataRow = grvDanhSach.GetFocusedDataRow
             If _dr.RowState = DataRowState.Modified Then Delete(_dr("ID_he", DataRowVersion.Original), _dr("ID_dt", DataRowVersion.Original), _dr("Nam_tuyen_sinh", DataRowVersion.Original))
-            Delete(_ID_he, _ID_kv, _Nam_nhap_hoc)
-            Insert(_ID_he, _ID_kv, _Nam_nhap_hoc, _SO_tien)
+            Delete(_ID_he, _ID_dt, _Nam_nhap_hoc)
+            Insert(_ID_he, _ID_dt, _Nam_nhap_hoc, _Phan_tram_mien_giam)
         Catch ex As Exception
             mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         Finally
@@ -90,16 +90,16 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_DoiTuong
             VisableID(False)
         End Try
     End Sub
-    Private Sub Delete(ID_he As Integer, ID_kv As Integer, Nam_tuyen_sinh As Integer)
+    Private Sub Delete(ID_he As Integer, ID_dt As Integer, Nam_tuyen_sinh As Integer)
         Dim _SQL As String
-        _SQL = "DELETE STU_HocPhiNhapHoc_DoiTuong WHERE ID_he=" & ID_he & " AND ID_dt=" & ID_kv & " AND Nam_tuyen_sinh=" & Nam_tuyen_sinh
+        _SQL = "DELETE STU_HocPhiNhapHoc_DoiTuong WHERE ID_he=" & ID_he & " AND ID_dt=" & ID_dt & " AND Nam_tuyen_sinh=" & Nam_tuyen_sinh
         TELVILIO.Machine.UDB.Execute(_SQL)
     End Sub
 
-    Private Sub Insert(ID_he As Integer, ID_kv As Integer, Nam_tuyen_sinh As Integer, So_tien As Integer)
+    Private Sub Insert(ID_he As Integer, ID_dt As Integer, Nam_tuyen_sinh As Integer, Phan_tram_mien_giam As Integer)
         Dim _SQL As String
         _SQL = "INSERT INTO STU_HocPhiNhapHoc_DoiTuong(ID_he,ID_dt,Nam_tuyen_sinh,Phan_tram_mien_giam)" &
-            " VALUES(" & ID_he & "," & ID_kv & "," & Nam_tuyen_sinh & "," & So_tien & ")"
+            " VALUES(" & ID_he & "," & ID_dt & "," & Nam_tuyen_sinh & "," & Phan_tram_mien_giam & ")"
         TELVILIO.Machine.UDB.Execute(_SQL)
     End Sub
 
@@ -109,11 +109,11 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_DoiTuong
             ' These keys are Int16, so values above 32767 overflow; the exception is shown and
             ' nothing is deleted.
             Dim _ID_he As Int16 = grvDanhSach.GetFocusedDataRow.Item("ID_he")
-            Dim _ID_kv As Int16 = grvDanhSach.GetFocusedDataRow.Item("ID_dt")
+            Dim _ID_dt As Int16 = grvDanhSach.GetFocusedDataRow.Item("ID_dt")
             Dim _Nam_nhap_hoc As Int16 = grvDanhSach.GetFocusedDataRow.Item("Nam_tuyen_sinh")
 
             If Windows.Forms.DialogResult.Yes = Windows.Forms.MessageBox.Show("Bạn chắc chắn muốn xóa dữ liệu này ?", "Lưu ý", Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Question) Then
-                Delete(_ID_he, _ID_kv, _Nam_nhap_hoc)
+                Delete(_ID_he, _ID_dt, _Nam_nhap_hoc)
                 Reload()
             End If
         Catch ex As Exception

@@ -76,15 +76,15 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_TrinhDoTN
     Private Sub grvDanhSach_RowUpdated(sender As Object, e As DevExpress.XtraGrid.Views.Base.RowObjectEventArgs) Handles grvDanhSach.RowUpdated
         Try
             Dim ID_he As Integer = grvDanhSach.GetFocusedDataRow.Item("ID_he")
-            Dim ID_kv As Integer = grvDanhSach.GetFocusedDataRow.Item("ID_trinh_do")
+            Dim ID_trinh_do As Integer = grvDanhSach.GetFocusedDataRow.Item("ID_trinh_do")
             ' A fractional percentage is rounded to an integer here, e.g. 12.7 becomes 13. An
             ' empty cell throws and is reported by the Catch.
-            Dim So_tien As Integer = grvDanhSach.GetFocusedDataRow.Item("Phan_tram_mien_giam")
+            Dim Phan_tram_mien_giam As Integer = grvDanhSach.GetFocusedDataRow.Item("Phan_tram_mien_giam")
             Dim Nam_tuyen_sinh As Integer = grvDanhSach.GetFocusedDataRow.Item("Nam_tuyen_sinh")
             Dim dr As DataRow = grvDanhSach.GetFocusedDataRow
             If dr.RowState = DataRowState.Modified Then Delete(dr("ID_he", DataRowVersion.Original), dr("ID_trinh_do", DataRowVersion.Original), dr("Nam_tuyen_sinh", DataRowVersion.Original))
-            Delete(ID_he, ID_kv, Nam_tuyen_sinh)
-            Insert(ID_he, ID_kv, Nam_tuyen_sinh, So_tien)
+            Delete(ID_he, ID_trinh_do, Nam_tuyen_sinh)
+            Insert(ID_he, ID_trinh_do, Nam_tuyen_sinh, Phan_tram_mien_giam)
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         Finally
@@ -96,13 +96,13 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_TrinhDoTN
 #End Region
 
 #Region "Delete_Insert"
-    Private Sub Delete(ID_he As Integer, ID_kv As Integer, Nam_tuyen_sinh As Integer)
-        Dim sTruyvan = "DELETE STU_HocPhiNhapHoc_TrinhDoTN WHERE ID_he=" & ID_he & " AND ID_trinh_do=" & ID_kv & " AND Nam_tuyen_sinh=" & Nam_tuyen_sinh
+    Private Sub Delete(ID_he As Integer, ID_trinh_do As Integer, Nam_tuyen_sinh As Integer)
+        Dim sTruyvan = "DELETE STU_HocPhiNhapHoc_TrinhDoTN WHERE ID_he=" & ID_he & " AND ID_trinh_do=" & ID_trinh_do & " AND Nam_tuyen_sinh=" & Nam_tuyen_sinh
         UDB.Execute(sTruyvan)
     End Sub
 
-    Private Sub Insert(ID_he As Integer, ID_kv As Integer, Nam_tuyen_sinh As Integer, So_tien As Integer)
-        Dim sTruyvan = "INSERT INTO STU_HocPhiNhapHoc_TrinhDoTN(ID_he,ID_trinh_do,Nam_tuyen_sinh,Phan_tram_mien_giam) VALUES(" & ID_he & "," & ID_kv & "," & Nam_tuyen_sinh & "," & So_tien & ")"
+    Private Sub Insert(ID_he As Integer, ID_trinh_do As Integer, Nam_tuyen_sinh As Integer, Phan_tram_mien_giam As Integer)
+        Dim sTruyvan = "INSERT INTO STU_HocPhiNhapHoc_TrinhDoTN(ID_he,ID_trinh_do,Nam_tuyen_sinh,Phan_tram_mien_giam) VALUES(" & ID_he & "," & ID_trinh_do & "," & Nam_tuyen_sinh & "," & Phan_tram_mien_giam & ")"
         UDB.Execute(sTruyvan)
     End Sub
 
@@ -113,10 +113,10 @@ Public Class frmTELVILIO_DM_HocPhiNhapHoc_TrinhDoTN
             ' Read as Int16, so a value above 32767 throws. The Catch then deletes nothing and
             ' shows the error.
             Dim ID_he As Int16 = grvDanhSach.GetFocusedDataRow.Item("ID_he")
-            Dim ID_kv As Int16 = grvDanhSach.GetFocusedDataRow.Item("ID_trinh_do")
+            Dim ID_trinh_do As Int16 = grvDanhSach.GetFocusedDataRow.Item("ID_trinh_do")
             Dim Nam_tuyen_sinh As Int16 = grvDanhSach.GetFocusedDataRow.Item("Nam_tuyen_sinh")
             If DialogResult.Yes = MessageBox.Show("Bạn chắc chắn muốn xóa dữ liệu này ?", "Lưu ý", MessageBoxButtons.YesNo, MessageBoxIcon.Question) Then
-                Delete(ID_he, ID_kv, Nam_tuyen_sinh)
+                Delete(ID_he, ID_trinh_do, Nam_tuyen_sinh)
                 Reload()
             End If
         Catch ex As Exception
