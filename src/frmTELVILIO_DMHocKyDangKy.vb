@@ -53,9 +53,9 @@ Public Class frmTELVILIO_DMHocKyDangKy
         '--------------------------
         Dim ColID As New DataGridViewTextBoxColumn
         With ColID
-            .Name = "Ky_dang_ky"
-            .DataPropertyName = "Ky_dang_ky"
-            .HeaderText = "Ky_dang_ky"
+            .Name = FieldID
+            .DataPropertyName = FieldID
+            .HeaderText = HeadID
             .Width = 10
             .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             .HeaderCell.Style.Alignment = DataGridViewContentAlignment.TopCenter
@@ -165,7 +165,7 @@ Public Class frmTELVILIO_DMHocKyDangKy
 	Private Function ValidForm() As Boolean
 		' Every check runs, even after one fails, so all faulty inputs get an error mark. Focus
 		' ends on the last control that failed.
-		Dim Msg As String = "", Flag As Boolean = True
+		Dim Flag As Boolean = True
 		ErrorProvider1.Dispose()
         If cmbDot.Text = "" Then
             ErrorProvider1.SetError(cmbDot, "Bạn phải nhập dữ liệu!")
@@ -210,28 +210,28 @@ Public Class frmTELVILIO_DMHocKyDangKy
 				Flag = False
 			End If
 		End If
-		Dim IsNumericdtpTu_ngay As Boolean = False
+		Dim IsDatedtpTu_ngay As Boolean = False
 		If dtpTu_ngay.Text.Length > 0 AndAlso (Not IsDate(dtpTu_ngay.Text)) Then
 			ErrorProvider1.SetError(dtpTu_ngay, "Phải nhập ngày!")
             dtpTu_ngay.Focus()
 			Flag = False
 		Else
-			IsNumericdtpTu_ngay = True
+			IsDatedtpTu_ngay = True
 		End If
-		Dim IsNumericdtpDen_ngay As Boolean = False
+		Dim IsDatedtpDen_ngay As Boolean = False
 		If dtpDen_ngay.Text.Length > 0 AndAlso (Not IsDate(dtpDen_ngay.Text)) Then
 			ErrorProvider1.SetError(dtpDen_ngay, "Phải nhập ngày!")
             dtpDen_ngay.Focus()
 			Flag = False
 		Else
-			IsNumericdtpDen_ngay = True
+			IsDatedtpDen_ngay = True
 		End If
-		If IsNumericdtpTu_ngay And IsNumericdtpDen_ngay Then
-			Dim VarValue1 As Date = CDate(dtpTu_ngay.Text)
-			Dim VarValue2 As Date = CDate(dtpDen_ngay.Text)
+		If IsDatedtpTu_ngay And IsDatedtpDen_ngay Then
+			Dim Tu_ngay As Date = CDate(dtpTu_ngay.Text)
+			Dim Den_ngay As Date = CDate(dtpDen_ngay.Text)
 			' The start date must be strictly earlier than the end date, so a range that starts
 			' and ends on the same day is rejected.
-			If (VarValue1 >= VarValue2) Then
+			If (Tu_ngay >= Den_ngay) Then
 				ErrorProvider1.SetError(dtpTu_ngay, "Giá trị 1 phải nhỏ hơn giá trị 2!")
 				ErrorProvider1.SetError(dtpDen_ngay, "Giá trị 1 phải nhỏ hơn giá trị 2!")
                 dtpDen_ngay.Focus()
@@ -269,7 +269,7 @@ Public Class frmTELVILIO_DMHocKyDangKy
 		Dim row As DataGridViewRow = DataGridViewDM.CurrentRow
 		If Not row Is Nothing Then
 			' ValueID is the key later used by Delete and by the update in Save.
-			ValueID = row.Cells("Ky_dang_ky").Value
+			ValueID = row.Cells(FieldID).Value
             ValueOption0 = row.Cells(FieldOption0).Value
 			ValueOption1 = row.Cells(FieldOption1).Value
 			ValueOption2 = row.Cells(FieldOption2).Value

@@ -92,7 +92,7 @@ Public Class frmTELVILIO_DMKhoa_ChuyenNganh
                         ' ID_khoa, ID_chuyen_nganh, ID_he.
                         Dim strSQL As String = "Insert Into STU_Khoa_ChuyenNganh Values(" & _idKhoa & "," & idNghe & "," & _idHe & ")"
                         Try
-                            Dim sl2 As Integer = UDB.Execute(strSQL)
+                            UDB.Execute(strSQL)
 
                         Catch ex As Exception
                             MessageBox.Show(ex.Message)
@@ -117,7 +117,7 @@ Public Class frmTELVILIO_DMKhoa_ChuyenNganh
             Dim id As Integer = CInt(grvNgheTheoKhoa.GetFocusedDataRow().Item("ID_chuyen_nganh"))
             If System.Windows.Forms.DialogResult.Yes = MessageBox.Show("Bạn có chắc chắn muốn xóa nghề này ?", "Lưu ý", MessageBoxButtons.YesNo, MessageBoxIcon.Question) Then
                 Dim stSQL As String = "Delete From STU_Khoa_ChuyenNganh Where ID_khoa = " & _idKhoa & " And ID_chuyen_nganh = " & id & "AND ID_he = " & _idHe
-                Dim result As Integer = UDB.Execute(stSQL)
+                UDB.Execute(stSQL)
 
             End If
             Load_Nghe_By_ID_Khoa()

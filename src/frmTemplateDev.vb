@@ -88,7 +88,6 @@ Public Class frmTemplateDev
     ''' "ABCDEF" fails. Only the empty string counts as missing, so spaces pass.
     ''' </summary>
     Private Function ValidForm() As Boolean
-        Dim Msg As String = ""
         Dim status As Boolean = True
 
         Me.ErrorProvider1.Dispose()
