@@ -158,14 +158,14 @@ Public Class frmTemplateDev
     ''' Kiểm tra Selectd index row vaf get value index trên DataGridView
     ''' </summary>
     ''' <remarks></remarks>
-    Private Function CheckSelectedGridView()
+    Private Sub CheckSelectedGridView()
         ' ValueID is the key that cmdEdit, cmdSave and cmdDelete pass on. It is only refreshed
         ' here, after a delete has cleared it.
         ValueID = CInt(GridViewDM.GetRowCellValue(GridViewDM.FocusedRowHandle, FieldID).ToString())
         txtMa.Text = GridViewDM.GetRowCellValue(GridViewDM.FocusedRowHandle, FieldMa).ToString()
         txtTen.Text = GridViewDM.GetRowCellValue(GridViewDM.FocusedRowHandle, FieldTen).ToString()
         GetValueFromUI()
-    End Function
+    End Sub
 
     ''' <summary>
     ''' Kiểm tra mã tồn tại với TextBox Mã, Bởi vì mã không thể trùng lặp nên cần loại bỏ
