@@ -160,7 +160,7 @@ Public Class frmTemplateDev
     ''' <remarks></remarks>
     Private Sub CheckSelectedGridView()
         ' ValueID is the key that cmdEdit, cmdSave and cmdDelete pass on. It is only refreshed
-        ' here, after a delete has cleared it.
+        ' here.
         ValueID = CInt(GridViewDM.GetRowCellValue(GridViewDM.FocusedRowHandle, FieldID).ToString())
         txtMa.Text = GridViewDM.GetRowCellValue(GridViewDM.FocusedRowHandle, FieldMa).ToString()
         txtTen.Text = GridViewDM.GetRowCellValue(GridViewDM.FocusedRowHandle, FieldTen).ToString()
